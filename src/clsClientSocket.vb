@@ -1,0 +1,175 @@
+Imports System
+Imports System.Net.Sockets
+
+Public Class clsClientSocket
+
+#Region " Class Variables "
+    Private gvTCPClient As TcpClient
+    Private gvNetworkStream As NetworkStream
+    Private gvTimeOut As Integer
+    Private gvHost As String
+    Private gvPort As Integer
+#End Region
+
+    Public Sub New()
+
+        Me.gvTCPClient = New TcpClient
+
+    End Sub
+
+    Public Function Connect(ByVal Host As String, ByVal Port As Integer, _
+                            ByVal TimeOut As Integer) As Boolean
+
+        Try
+            Me.gvPort = Port
+            Me.gvHost = Host
+
+            Me.gvTCPClient.Connect(Me.gvHost, Me.gvPort)
+            Me.gvNetworkStream = Me.gvTCPClient.GetStream
+
+        Catch ex As Exception
+            ' Do nothing ???
+
+        End Try
+
+        ' Connect errors are swallowed, so False here is the only failure signal.
+        Return Me.gvTCPClient.Connected
+
+    End Function
+
+    Public Function Disconnect() As Boolean
+
+        Try
+
+            Me.gvTCPClient.Close()
+            ' Once the client is cleared, this instance cannot connect again.
+            Me.gvTCPClient = Nothing
+            Me.gvNetworkStream = Nothing
+            Disconnect = True
+
+        Catch ex As Exception
+            Disconnect = False
+
+        End Try
+
+    End Function
+
+    Public Function isConnected() As Boolean
+
+        Try
+            ' After Disconnect the exception is caught and the function returns its default,
+            ' False.
+            isConnected = Me.gvTCPClient.Connected
+
+        Catch ex As Exception
+            ' Do nothing ???
+
+        End Try
+
+    End Function
+
+    Public Function SendText(ByRef DisplayLog As TextBox, _
+                             ByVal TextRequest As String, _
+                             ByRef TextReplay As String) As Boolean
+
+        Try
+            ' And evaluates all three operands, so a stream that was never opened throws here; the
+            ' catch then leaves the result False and TextReplay unchanged.
+            If Me.gvTCPClient.Connected And Me.gvNetworkStream.CanWrite _
+                And Me.gvNetworkStream.CanRead Then
+
+                ' Send the message
+                Dim bytSendData As Byte() = System.Text.Encoding.ASCII. _
+                                GetBytes(TextRequest)
+                ' ASCII encoding turns any non-ASCII character into '?'.
+                Me.gvNetworkStream.Write(bytSendData, 0, bytSendData.Length)
+
+                ' Receive the message
+                Dim bytReceiveData(1024) As Byte
+                Dim strReceiveData As New Text.StringBuilder
+
+                Dim intLoop As Integer = 0
+                DisplayLog.Text = DisplayLog.Text & Environment.NewLine & _
+                                "Receiving data form VELRIVEX Server"
+
+                ' Reads at least once, blocking until the server sends something, then keeps
+                ' reading only while bytes are already buffered, so the reply ends at the first
+                ' pause in arrival.
+                Do
+                    ' The array declared with upper bound 1024 has 1025 elements, so each Read
+                    ' returns at most 1025 bytes, and only intLoop of them are decoded.
+                    intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
+                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
+                Loop While Me.gvNetworkStream.DataAvailable
+
+                ' Read the replay from the server
+                TextReplay = strReceiveData.ToString
+                SendText = True
+                DisplayLog.Text = DisplayLog.Text & Environment.NewLine & _
+                                    "Data received"
+            Else
+                TextReplay = ""
+                SendText = False
+
+            End If
+
+
+        Catch ex As Exception
+            ' Do nothing ???
+
+        End Try
+
+    End Function
+
+    Public Function SendTextToXMLDocument(ByRef DisplayLog As TextBox, _
+                                          ByVal TextRequest As String, _
+                                          ByRef XMLReplayDoc As Xml.XmlDocument) As Boolean
+
+        Try
+            If Me.gvTCPClient.Connected And Me.gvNetworkStream.CanWrite _
+                                       And Me.gvNetworkStream.CanRead Then
+
+                ' Send the message
+                Dim bytSendData As Byte() = System.Text.Encoding.ASCII. _
+                                GetBytes(TextRequest)
+
+                Me.gvNetworkStream.Write(bytSendData, 0, bytSendData.Length)
+
+                Dim bytReceiveData(1024) As Byte
+                Dim strReceiveData As New Text.StringBuilder
+                Dim intLoop As Integer = 0
+
+                Do
+                    intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
+                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
+                Loop While Me.gvNetworkStream.DataAvailable
+
+                ' Read the replay from the server
+                Try
+                    ' With no resolver, LoadXml fetches no external DTDs or entities named in the
+                    ' reply.
+                    XMLReplayDoc.XmlResolver = Nothing
+                    XMLReplayDoc.LoadXml(strReceiveData.ToString)
+                Catch ex As Exception
+                    ' Do nothing ????
+
+                End Try
+
+                ' True means the exchange ran; if the reply was not valid XML, the document keeps
+                ' its previous contents.
+                SendTextToXMLDocument = True
+
+            Else
+                SendTextToXMLDocument = False
+
+            End If
+
+
+        Catch ex As Exception
+            ' Do nothing
+
+        End Try
+
+    End Function
+
+End Class
