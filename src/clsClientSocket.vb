@@ -24,6 +24,7 @@ Public Class clsClientSocket
             Me.gvPort = Port
             Me.gvHost = Host
 
+            If Me.gvTCPClient Is Nothing Then Me.gvTCPClient = New TcpClient
             Me.gvTCPClient.Connect(Me.gvHost, Me.gvPort)
             Me.gvNetworkStream = Me.gvTCPClient.GetStream
 
@@ -42,7 +43,7 @@ Public Class clsClientSocket
         Try
 
             Me.gvTCPClient.Close()
-            ' Once the client is cleared, this instance cannot connect again.
+            ' Once the client is cleared, Connect makes a new one.
             Me.gvTCPClient = Nothing
             Me.gvNetworkStream = Nothing
             Disconnect = True
