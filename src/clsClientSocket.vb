@@ -23,6 +23,7 @@ Public Class clsClientSocket
         Try
             Me.gvPort = Port
             Me.gvHost = Host
+            Me.gvTimeOut = TimeOut
 
             If Me.gvTCPClient Is Nothing Then Me.gvTCPClient = New TcpClient
             Me.gvTCPClient.Connect(Me.gvHost, Me.gvPort)
@@ -94,14 +95,16 @@ Public Class clsClientSocket
                                 "Receiving data form VELRIVEX Server"
 
                 ' Reads at least once, blocking until the server sends something, then keeps
-                ' reading only while bytes are already buffered, so the reply ends at the first
-                ' pause in arrival.
+                ' reading while bytes are already buffered or, until the reply is a whole XML
+                ' document, while more arrive within the time-out.
                 Do
                     ' The array declared with upper bound 1024 has 1025 elements, so each Read
                     ' returns at most 1025 bytes, and only intLoop of them are decoded.
                     intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
                     strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
-                Loop While Me.gvNetworkStream.DataAvailable
+                Loop While Me.gvNetworkStream.DataAvailable OrElse (intLoop > 0 AndAlso _
+                    Not isWholeReply(strReceiveData.ToString) AndAlso _
+                    Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
 
                 ' Read the replay from the server
                 TextReplay = strReceiveData.ToString
@@ -143,7 +146,9 @@ Public Class clsClientSocket
                 Do
                     intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
                     strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
-                Loop While Me.gvNetworkStream.DataAvailable
+                Loop While Me.gvNetworkStream.DataAvailable OrElse (intLoop > 0 AndAlso _
+                    Not isWholeReply(strReceiveData.ToString) AndAlso _
+                    Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
 
                 ' Read the replay from the server
                 Try
@@ -152,12 +157,12 @@ Public Class clsClientSocket
                     XMLReplayDoc.XmlResolver = Nothing
                     XMLReplayDoc.LoadXml(strReceiveData.ToString)
                 Catch ex As Exception
-                    ' Do nothing ????
+                    ' A reply that is not well-formed XML returns False.
+                    Exit Function
 
                 End Try
 
-                ' True means the exchange ran; if the reply was not valid XML, the document keeps
-                ' its previous contents.
+                ' True means the exchange ran and the reply was loaded.
                 SendTextToXMLDocument = True
 
             Else
@@ -168,6 +173,22 @@ Public Class clsClientSocket
 
         Catch ex As Exception
             ' Do nothing
+
+        End Try
+
+    End Function
+
+    ' A reply is whole once it is a well-formed XML document.
+    Private Function isWholeReply(ByVal TextReplay As String) As Boolean
+
+        Try
+            Dim XMLDoc As New Xml.XmlDocument
+            XMLDoc.XmlResolver = Nothing
+            XMLDoc.LoadXml(TextReplay)
+            isWholeReply = True
+
+        Catch ex As Exception
+            isWholeReply = False
 
         End Try
 

@@ -21,6 +21,27 @@ Public Class Main1Tests
         Return CType(listener.LocalEndpoint, IPEndPoint).Port
     End Function
 
+    ' A server of the test's own: it reads one request and answers with the given parts, half a
+    ' second apart, then closes.
+    Private Shared Function ServeOnce(ByVal ParamArray parts As String()) As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim server As New Thread(Sub()
+                                     Using client As TcpClient = listener.AcceptTcpClient()
+                                         client.GetStream().Read(New Byte(4095) {}, 0, 4096)
+                                         For Each part As String In parts
+                                             Thread.Sleep(500)
+                                             Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(part)
+                                             client.GetStream().Write(bytes, 0, bytes.Length)
+                                         Next
+                                     End Using
+                                     listener.Stop()
+                                 End Sub)
+        server.IsBackground = True
+        server.Start()
+        Return CType(listener.LocalEndpoint, IPEndPoint).Port
+    End Function
+
     Public Sub New()
         form = Global.Practice102.My.MyProject.Forms.Main1
         form.Show()
@@ -51,6 +72,10 @@ Public Class Main1Tests
         Assert.Equal("&Disconnect", form.bConnect.Text)
         Assert.False(form.eIPAddress.Enabled Or form.sePort1.Enabled)
         Assert.True(form.bLogin.Enabled And form.bExecute.Enabled)
+        form.bConnect.PerformClick()
+        form.sePort1.Value = ServeOnce("<SGC_SERVER>first part ", "second part</SGC_SERVER>")
+        form.bConnect.PerformClick()
+        Assert.Equal("<SGC_SERVER>first part second part</SGC_SERVER>", form.Memo2.Text)
     End Sub
 
     <Fact>
@@ -104,5 +129,8 @@ Public Class Main1Tests
         form.bConnect.PerformClick()
         Assert.True(TCPClient.SendTextToXMLDocument(form.mSLog, LoginString, reply))
         Assert.Equal("Login", reply.SelectSingleNode("/SGC_SERVER/SERVER_STRING/@COMMAND").Value)
+        TCPClient.Disconnect()
+        TCPClient.Connect("127.0.0.1", ServeOnce("<SGC_SERVER>not closed"), 1000)
+        Assert.False(TCPClient.SendTextToXMLDocument(form.mSLog, LoginString, reply))
     End Sub
 End Class
