@@ -9,13 +9,15 @@ Imports System.Threading
 Public Class Main1Tests
     Implements IDisposable
 
-    Private Shared ReadOnly ServerPort As Integer = StartServer()
+    Private Shared ReadOnly ServerPort As Integer = Listen(Sub(listener) SgcServer.SgcServer.Serve(listener))
     Private ReadOnly form As Main1
 
-    Private Shared Function StartServer() As Integer
+    ' Runs serve on a background thread with a listener on a loopback port of the tests' own, and
+    ' returns that port.
+    Private Shared Function Listen(ByVal serve As Action(Of TcpListener)) As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
-        Dim server As New Thread(Sub() SgcServer.SgcServer.Serve(listener))
+        Dim server As New Thread(Sub() serve(listener))
         server.IsBackground = True
         server.Start()
         Return CType(listener.LocalEndpoint, IPEndPoint).Port
@@ -24,22 +26,17 @@ Public Class Main1Tests
     ' A server of the test's own: it reads one request and answers with the given parts, half a
     ' second apart, then closes.
     Private Shared Function ServeOnce(ByVal ParamArray parts As String()) As Integer
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
-        Dim server As New Thread(Sub()
-                                     Using client As TcpClient = listener.AcceptTcpClient()
-                                         client.GetStream().Read(New Byte(4095) {}, 0, 4096)
-                                         For Each part As String In parts
-                                             Thread.Sleep(500)
-                                             Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(part)
-                                             client.GetStream().Write(bytes, 0, bytes.Length)
-                                         Next
-                                     End Using
-                                     listener.Stop()
-                                 End Sub)
-        server.IsBackground = True
-        server.Start()
-        Return CType(listener.LocalEndpoint, IPEndPoint).Port
+        Return Listen(Sub(listener)
+                          Using client As TcpClient = listener.AcceptTcpClient()
+                              client.GetStream().Read(New Byte(4095) {}, 0, 4096)
+                              For Each part As String In parts
+                                  Thread.Sleep(500)
+                                  Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(part)
+                                  client.GetStream().Write(bytes, 0, bytes.Length)
+                              Next
+                          End Using
+                          listener.Stop()
+                      End Sub)
     End Function
 
     Public Sub New()
