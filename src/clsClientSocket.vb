@@ -90,7 +90,7 @@ Public Class clsClientSocket
                 Dim bytReceiveData(1024) As Byte
                 Dim strReceiveData As New Text.StringBuilder
 
-                Dim intLoop As Integer = 0
+                Dim intBytesRead As Integer = 0
                 DisplayLog.Text = DisplayLog.Text & Environment.NewLine & _
                                 "Receiving data form VELRIVEX Server"
 
@@ -99,10 +99,10 @@ Public Class clsClientSocket
                 ' document, while more arrive within the time-out.
                 Do
                     ' The array declared with upper bound 1024 has 1025 elements, so each Read
-                    ' returns at most 1025 bytes, and only intLoop of them are decoded.
-                    intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
-                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
-                Loop While Me.gvNetworkStream.DataAvailable OrElse (intLoop > 0 AndAlso _
+                    ' returns at most 1025 bytes, and only intBytesRead of them are decoded.
+                    intBytesRead = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
+                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intBytesRead))
+                Loop While Me.gvNetworkStream.DataAvailable OrElse (intBytesRead > 0 AndAlso _
                     Not isWholeReply(strReceiveData.ToString) AndAlso _
                     Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
 
@@ -141,12 +141,12 @@ Public Class clsClientSocket
 
                 Dim bytReceiveData(1024) As Byte
                 Dim strReceiveData As New Text.StringBuilder
-                Dim intLoop As Integer = 0
+                Dim intBytesRead As Integer = 0
 
                 Do
-                    intLoop = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
-                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intLoop))
-                Loop While Me.gvNetworkStream.DataAvailable OrElse (intLoop > 0 AndAlso _
+                    intBytesRead = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
+                    strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intBytesRead))
+                Loop While Me.gvNetworkStream.DataAvailable OrElse (intBytesRead > 0 AndAlso _
                     Not isWholeReply(strReceiveData.ToString) AndAlso _
                     Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
 
