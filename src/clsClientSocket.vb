@@ -102,9 +102,8 @@ Public Class clsClientSocket
                     ' returns at most 1025 bytes, and only intBytesRead of them are decoded.
                     intBytesRead = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
                     strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intBytesRead))
-                Loop While Me.gvNetworkStream.DataAvailable OrElse (intBytesRead > 0 AndAlso _
-                    Not isWholeReply(strReceiveData.ToString) AndAlso _
-                    Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
+                Loop While Me.gvNetworkStream.DataAvailable OrElse _
+                    (intBytesRead > 0 AndAlso isReplyPending(strReceiveData.ToString))
 
                 ' Read the replay from the server
                 TextReplay = strReceiveData.ToString
@@ -146,9 +145,8 @@ Public Class clsClientSocket
                 Do
                     intBytesRead = Me.gvNetworkStream.Read(bytReceiveData, 0, bytReceiveData.Length)
                     strReceiveData.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, intBytesRead))
-                Loop While Me.gvNetworkStream.DataAvailable OrElse (intBytesRead > 0 AndAlso _
-                    Not isWholeReply(strReceiveData.ToString) AndAlso _
-                    Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead))
+                Loop While Me.gvNetworkStream.DataAvailable OrElse _
+                    (intBytesRead > 0 AndAlso isReplyPending(strReceiveData.ToString))
 
                 ' Read the replay from the server
                 Try
@@ -178,17 +176,18 @@ Public Class clsClientSocket
 
     End Function
 
-    ' A reply is whole once it is a well-formed XML document.
-    Private Function isWholeReply(ByVal TextReplay As String) As Boolean
+    ' More of a reply is on its way while it is not yet a well-formed XML document and more
+    ' bytes arrive within the time-out.
+    Private Function isReplyPending(ByVal TextReplay As String) As Boolean
 
         Try
             Dim XMLDoc As New Xml.XmlDocument
             XMLDoc.XmlResolver = Nothing
             XMLDoc.LoadXml(TextReplay)
-            isWholeReply = True
+            isReplyPending = False
 
         Catch ex As Exception
-            isWholeReply = False
+            isReplyPending = Me.gvTCPClient.Client.Poll(Me.gvTimeOut * 1000, SelectMode.SelectRead)
 
         End Try
 
